@@ -1,6 +1,15 @@
 Partial Class FormMain
     Inherits System.Windows.Forms.Form
 
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
@@ -724,4 +733,59 @@ Partial Class FormMain
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents MenuStrip_Main As System.Windows.Forms.MenuStrip
+    Friend WithEvents MenuToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents InfoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UscitaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel_Form As System.Windows.Forms.Panel
+    Friend WithEvents StatusStrip_Info As System.Windows.Forms.StatusStrip
+    Friend WithEvents ToolStripStatusLabel_DriverPrinter As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel_Nome_Layout As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLingua As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents SelezionaStampanteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrintDialog_Setting As System.Windows.Forms.PrintDialog
+    Friend WithEvents PictureBox_Logo As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolStripStatusFlagSalvaScelte As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ListBox_Device As System.Windows.Forms.ListBox
+    Friend WithEvents Button_PKG_Del As System.Windows.Forms.Button
+    Friend WithEvents Button_PKG_Sel As System.Windows.Forms.Button
+    Friend WithEvents Label_PKG_FASCIATORI_PALLET As System.Windows.Forms.Label
+    Friend WithEvents SelezionaLayoutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Panel_Peso_Bilancia As System.Windows.Forms.Panel
+    Friend WithEvents Button_Bilancia_Richiesta_Peso_KG As System.Windows.Forms.Button
+    Friend WithEvents TextBox_Peso_Bilancia As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Peso_Bilancia As System.Windows.Forms.Label
+    Friend WithEvents OpenFileDialog_File As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents Label_Info_Fasciatore As System.Windows.Forms.Label
+    Friend WithEvents Label_FASCIATORE_SELEZIONATO As System.Windows.Forms.Label
+    Friend WithEvents Panel_Pallet_Info As System.Windows.Forms.Panel
+    Friend WithEvents TextBox_Pallet_Volume As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Pallet_Volume As System.Windows.Forms.Label
+    Friend WithEvents TextBox_Pallet_Altezza As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Pallet_Altezza As System.Windows.Forms.Label
+    Friend WithEvents CheckBox_PALLET_STANDARD As System.Windows.Forms.CheckBox
+    Friend WithEvents Label_TIPO_BILANCIA_MSG As System.Windows.Forms.Label
+    Friend WithEvents Label_Contatore_Progressivo As System.Windows.Forms.Label
+    Friend WithEvents Label_Progressivo As System.Windows.Forms.Label
+    Friend WithEvents Timer_Controllo_File_Fasciatori As System.Windows.Forms.Timer
+    Friend WithEvents TextBox_CAMPO_AGGIUNTIVO As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Campo_Aggiuntivo As System.Windows.Forms.Label
+    Friend WithEvents Panel_Ragione_Sociale As System.Windows.Forms.Panel
+    Friend WithEvents TextBox_Campo4 As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Citta As System.Windows.Forms.Label
+    Friend WithEvents TextBox_Campo5 As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Campo4 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_Campo3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Campo3 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_Campo2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Campo2 As System.Windows.Forms.Label
+    Friend WithEvents TextBox_Campo1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label_Campo1 As System.Windows.Forms.Label
+    Friend WithEvents Panel_PALLET_FUORI_STD As System.Windows.Forms.Panel
+    Friend WithEvents TextBox_PALLET_W As System.Windows.Forms.TextBox
+    Friend WithEvents Label_PALLET_W As System.Windows.Forms.Label
+
 End Class
