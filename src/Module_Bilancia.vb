@@ -27,8 +27,15 @@ Module Module_Bilancia
 
     End Function
 
+    ''' <summary>
+    ''' The same fields as TIPO1, plus the weighing id in field 4. With fewer than 5 fields,
+    ''' peso_corrente is left untouched and its previous peso_stabile is returned.
+    ''' </summary>
     Public Function Elabora_Peso_Bilancia_OMOLOGATA_TIPO2(str_valorea As String, peso_corrente As Class_Bilancia) As Boolean
-
+        Dim a_val_splitted() As String = str_valorea.Split(",")
+        If a_val_splitted.Count < 5 Then Return peso_corrente.peso_stabile
+        Elabora_Peso_Bilancia_OMOLOGATA_TIPO2 = Elabora_Peso_Bilancia_NON_OMOLOGATA_TIPO1(str_valorea, peso_corrente)
+        peso_corrente.id_pesata = a_val_splitted(4)
     End Function
 
 End Module

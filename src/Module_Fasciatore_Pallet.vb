@@ -8,7 +8,7 @@ Module Module_Fasciatore_Pallet
         c.id_fasciapallet = ""
         c.data = ""
         c.ora = ""
-        c.id_fasciapallet = ""
+        c.ip_associato = ""
         c.altezza_bancale = ""
     End Sub
 

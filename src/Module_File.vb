@@ -72,8 +72,6 @@ Module Module_File
                 Loop
                 'close the file
                 sr.Close()
-                ' Waits for a line on standard input before returning.
-                Console.ReadLine()
             Catch e As Exception
                 MsgBox("Errore" & vbCr & e.Message, MsgBoxStyle.Critical, "Leggi_File_Testo_Riga_Riga")
                 Leggi_File_Testo_Riga_Riga = False
