@@ -546,7 +546,8 @@ Partial Public Class FormMain
         Dim valori As Dictionary(Of String, String) = Etichetta_Valori()
         valori("COPIA") = String.Format(Ini_File.Layout_Format_Qty_Label_Copy, copia, n_copie)
         Dim disegnati As String = ""
-        g.PageUnit = GraphicsUnit.Millimeter
+        ' Points, not millimetres: Mono's printer graphics always draws in points, whatever PageUnit.
+        g.PageUnit = GraphicsUnit.Point
         For Each riga As String In System.IO.File.ReadAllLines(Ini_File.nome_file_layout)
             Dim campi() As String = riga.Split(";".ToCharArray(), 4)
             If campi.Length = 4 Then
@@ -555,7 +556,7 @@ Partial Public Class FormMain
                     testo = testo.Replace("{" & valore.Key & "}", valore.Value)
                 Next
                 Using carattere As New Font(FontFamily.GenericSansSerif, CSng(GetDouble(campi(2))))
-                    g.DrawString(testo, carattere, Brushes.Black, CSng(GetDouble(campi(0))), CSng(GetDouble(campi(1))))
+                    g.DrawString(testo, carattere, Brushes.Black, CSng(GetDouble(campi(0)) * 72 / 25.4), CSng(GetDouble(campi(1)) * 72 / 25.4))
                 End Using
                 disegnati = disegnati & testo & vbCrLf
             End If
@@ -617,7 +618,7 @@ Partial Public Class FormMain
 
     Private Sub LinguaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinguaToolStripMenuItem.Click
         If MessageBox.Show(String.Format(AskMessage_Cambio_Lingua, vbCrLf), FormCaption_Attenzione, MessageBoxButtons.YesNo) <> Windows.Forms.DialogResult.Yes Then Exit Sub
-        If Ini_File.password <> "" AndAlso InputBox("Password", LinguaToolStripMenuItem.Text) <> Ini_File.password Then Exit Sub
+        If Ini_File.password <> "" AndAlso InputBox("Password", LinguaToolStripMenuItem.Text.Replace("&", "")) <> Ini_File.password Then Exit Sub
         Dim frm As New Form_Scelta_Lingua
         frm.Lista_Lingue = Ini_File.Liste_Lingue_Disponibili
         frm.Lingua_Scelta = Ini_File.Lingua
@@ -638,7 +639,7 @@ Partial Public Class FormMain
     End Sub
 
     Private Sub InfoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InfoToolStripMenuItem.Click, PictureBox_Logo.DoubleClick
-        MessageBox.Show(Application.ProductName & " " & Application.ProductVersion & vbCrLf & File_Configurazione(), InfoToolStripMenuItem.Text)
+        MessageBox.Show(My.Application.Info.ProductName & " " & My.Application.Info.Version.ToString() & vbCrLf & File_Configurazione(), InfoToolStripMenuItem.Text.Replace("&", ""))
     End Sub
 
     Private Sub UscitaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UscitaToolStripMenuItem.Click

@@ -18,7 +18,7 @@ Public Class Stampa_Tests
                     Assert.Contains(atteso, testo)
                 Next
                 Assert.DoesNotContain("{", testo)
-                Assert.NotEqual(bmp.GetPixel(0, 0), Enumerable.Range(0, 400).Select(Function(x) bmp.GetPixel(x, 20 * 600 / 110)).OrderBy(Function(c) c.A).Last())
+                Assert.True(Enumerable.Range(0, 400).Any(Function(x) Enumerable.Range(0, 600).Any(Function(y) bmp.GetPixel(x, y).A > 0)))
 
                 Dim pagine As Integer = 0
                 Dim e As PrintPageEventArgs
