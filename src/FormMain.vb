@@ -346,7 +346,7 @@ Partial Public Class FormMain
         Dim valori() As String = record.Split(",")
         Dim testo As String = ""
         For i As Integer = 0 To UBound(valori)
-            testo = testo & IIf(i <= UBound(nomi), nomi(i), i) & " : " & valori(i) & vbCrLf
+            testo = testo & If(i <= UBound(nomi), nomi(i), CStr(i)) & " : " & valori(i) & vbCrLf
         Next
         Return testo
     End Function
