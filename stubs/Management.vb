@@ -3,7 +3,6 @@
 ' on a machine that is not Windows. It gives only what SecurityManager calls: the class
 ' Win32_NetworkAdapterConfiguration with "IPEnabled" and "MacAddress" ("AA:BB:CC:DD:EE:FF") for
 ' this machine's adapters that are up and not loopback, read from System.Net.NetworkInformation.
-Imports System.Net.NetworkInformation
 
 Namespace Global.System.Management
 

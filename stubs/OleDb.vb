@@ -5,9 +5,6 @@
 ' Lingue.mdb, is an SQLite file built from stubs/Lingue.sql). As in OleDb, parameters bind by
 ' position, whether the SQL marks them with ? or with @names: each one takes the name of the
 ' marker at its place, so the SQL stays as it is given.
-Imports System.Data.Common
-Imports System.IO
-Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
 

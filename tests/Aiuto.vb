@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ' The tests share Ini_File and the main window's default instance: one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 

@@ -1,5 +1,3 @@
-Imports System.Globalization
-
 Public Class Avvio_Pallet_Tests
 
     <Fact>

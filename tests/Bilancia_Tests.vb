@@ -1,6 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
-
 Public Class Bilancia_Tests
 
     <Fact>

@@ -3,10 +3,6 @@
 ' Elabora_Peso_Bilancia_NON_OMOLOGATA_TIPO1 parses:  <ST|US>,GS,<weight in 8 chars><unit>,<unit>
 ' e.g. "ST,GS,  12.340kg,kg". With a weighing id (scale of type 2) ",<id>" is added as field 4.
 ' Usage: Bilancia <port> <weight> <ST|US> [unit, default kg] [weighing id]
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.IO
-Imports System.Text
 
 Module Bilancia
 
