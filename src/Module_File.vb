@@ -89,6 +89,7 @@ Module Module_File
                 writer.WriteLine(linee(i))
             Next
             writer.Close()
+            Scrivi_File_Testo_Riga_Riga = True
         Catch e As Exception
             MsgBox("Errore" & vbCr & e.Message, MsgBoxStyle.Critical, "Scrivi_File_Testo_Riga_Riga")
         End Try

@@ -251,7 +251,7 @@ Module Module_Lingua
 
     ''' <summary>
     ''' Inserts one row with the text in the [ita] column. Returns False when the database file is
-    ''' missing or the insert fails with an unlisted error.
+    ''' missing or the insert fails with an error other than a key that is already there.
     ''' </summary>
     Public Function Salva_DB_Lingua(ByVal str_form As String, _
                                     ByVal str_rif As String, _
@@ -308,10 +308,6 @@ Module Module_Lingua
         cmd.Parameters.AddWithValue("@winform", str_form)
         cmd.Parameters.AddWithValue("@Riferimento", str_rif)
         cmd.Parameters.AddWithValue("@Componente", str_component)
-        ' Correzione della stringa 
-        ' per gestione caratteri '
-        ' per il campo Tabella Access
-        str_valore = str_valore.Replace("'", "''")
         cmd.Parameters.AddWithValue("@ita", str_valore)
 
         FLG_OK = True
@@ -320,11 +316,11 @@ Module Module_Lingua
             ' Counts only rows actually inserted. This module only ever increments it.
             l_LINGUE_MESSAGGI_AGGIUNTI = l_LINGUE_MESSAGGI_AGGIUNTI + 1
         Catch ex As Exception
-            ' The insert failure is classified by the hash of its message text. The two listed
-            ' values set FLG_Parameter_Exist and leave FLG_OK True, so the call still returns
-            ' True. Any other failure shows the error and returns False.
-            If ex.Message.GetHashCode.ToString = "1783522761" Or _
-               ex.Message.GetHashCode.ToString = "1939342761" Then
+            ' A key that is already there (Access error 3022, duplicate values in the index) sets
+            ' FLG_Parameter_Exist and leaves FLG_OK True, so the call still returns True. Any other
+            ' failure shows the error and returns False.
+            If TypeOf ex Is System.Data.OleDb.OleDbException AndAlso _
+               CType(ex, System.Data.OleDb.OleDbException).Errors(0).SQLState = "3022" Then
 
                 ' -- Gestione Flag to update
                 FLG_Parameter_Exist = True
@@ -425,7 +421,8 @@ Module Module_Lingua
 
     ''' <summary>
     ''' cnn must be open. Only Label, Button, CheckBox and Form controls are translated, and names
-    ''' containing DEBUG are skipped. Returns False when any lookup gives Nothing.
+    ''' containing DEBUG are skipped. A lookup that gives no text keeps the control's text and
+    ''' makes the result False.
     ''' </summary>
     Public Function Form_Leggi_Messaggi(ByVal cnn As System.Data.OleDb.OleDbConnection, _
                                         ByVal f As Form, str_lingua As String) As Boolean
@@ -451,7 +448,7 @@ Module Module_Lingua
                 ' DEBUG-named controls keep their designer text.
                 If Not (InStr(UCase(elem.Name), "DEBUG") > 0) Then
                     str_messaggio = Leggi_DB_Lingua(cnn, f.Name, elem.Parent.Name, elem.Name, str_parametro_lingua)
-                    If Not IsNothing(str_messaggio) Then
+                    If str_messaggio <> "" Then
                         elem.Text = str_messaggio
                     Else
                         FLG_LETTA_VOCE = False
@@ -486,8 +483,7 @@ Module Module_Lingua
 
             Debug.Print(dropDownItem.Name & " - " & dropDownItem.Text & " - menu")
             str_messaggio = Leggi_DB_Lingua(cnn, f.Name, "menu", dropDownItem.Name, str_parametro_lingua)
-            ' An empty result keeps the item's current text, unlike Form_Leggi_Messaggi, which
-            ' assigns whatever comes back.
+            ' An empty result keeps the item's current text, as in Form_Leggi_Messaggi.
             If str_messaggio <> "" Then
                 dropDownItem.Text = str_messaggio
             End If
@@ -588,6 +584,7 @@ Module Module_Lingua
                     End If
                 End If
             Catch ex As Exception
+                rs.Close()
                 MsgBox("Error" & ex.Message.GetHashCode & Chr(13) & ex.Message & vbCrLf & vbCrLf & str_sql, MsgBoxStyle.Critical, "Leggi_DB_Lingua Fld (" & str_campo_lingua_sel & ")")
             End Try
         Else
@@ -650,7 +647,7 @@ Module Module_Lingua
 
     ''' <summary>
     ''' The first message is the gate. The other messages are read and True is returned only when it
-    ''' is not Nothing. Component names equal the variable names written by Messaggi_Form_Std_Save.
+    ''' is found with a text. Component names equal the variable names written by Messaggi_Form_Std_Save.
     ''' </summary>
     Public Function Messaggi_Form_Std_Read(ByVal cnn As System.Data.OleDb.OleDbConnection, _
                                       ByVal f As Form, str_lingua As String) As Boolean
@@ -667,7 +664,7 @@ Module Module_Lingua
         ' LETTURE DATABASE
         ' ------------------------------------------
         str_messaggio = Leggi_DB_Lingua(cnn, f.Name, "message", "MessaggioParametroStampanteMemorizzato", str_parametro_lingua)
-        If Not IsNothing(str_messaggio) Then
+        If str_messaggio <> "" Then
             MessaggioParametroStampanteMemorizzato = str_messaggio
             MessaggioParametroLayoutMemorizzato = Leggi_DB_Lingua(cnn, f.Name, "message", "MessaggioParametroLayoutMemorizzato", str_parametro_lingua)
             MessaggioBilancia_Impossibile_Collegarsi = Leggi_DB_Lingua(cnn, f.Name, "message", "MessaggioBilancia_Impossibile_Collegarsi", str_parametro_lingua)

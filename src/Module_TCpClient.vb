@@ -43,9 +43,10 @@ Module Module_TCpClient
             Debug.Print("Connessione fallita!" & vbCr & ip_server & "(" & port & ")")
         End Try
 
-        ' If the connection fails, the function returns False and client stays a new, unconnected
-        ' TcpClient.
+        ' If the connection fails, the function returns False and client stays a closed,
+        ' unconnected TcpClient.
         If Not client.Connected Then
+            client.Close()
         Else
             Try
                 ' The timer starts before the write; if the send fails, Tcpip_Close stops it
@@ -99,18 +100,18 @@ Module Module_TCpClient
         Tcpip_Close = True
     End Function
 
-    Public Function TcpIp_Send_CMD_and_Wait_Data(ip_server As String, port As Integer, message As [String], str_risposta As String) As Integer
+    Public Function TcpIp_Send_CMD_and_Wait_Data(ip_server As String, port As Integer, message As [String], ByRef str_risposta As String) As Integer
         str_risposta = ""
         'Costruisce il risultato da restituire
         Dim rc As Integer = -1
         TcpIp_Send_CMD_and_Wait_Data = rc
 
+        'Create a TcpClient.
+        'Note, for this client to work you need to have a TcpServer 
+        'connected to the same address as specified by the server, port
+        'combination.
+        Dim client As New TcpClient()
         Try
-            'Create a TcpClient.
-            'Note, for this client to work you need to have a TcpServer 
-            'connected to the same address as specified by the server, port
-            'combination.
-            Dim client As New TcpClient()
             client.SendTimeout = 1000       '-send timeout 1000 ms
             client.ReceiveTimeout = 1000    '-receive timeout 1000 ms
             '-connect
@@ -141,11 +142,14 @@ Module Module_TCpClient
             '-clean up and close;dispose;kill
             stream.Close()
             client.Close()
+            rc = 0
 
         Catch e As ArgumentNullException
             Console.WriteLine("ArgumentNullException: {0}", e)
         Catch e As SocketException
             Console.WriteLine("SocketException: {0}", e)
+        Finally
+            client.Close()
         End Try
 
         ' Console.Read blocks until a character arrives on standard input.

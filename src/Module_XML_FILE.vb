@@ -49,7 +49,7 @@ Module Module_XML_FILE
                 aas = node.Item("WEIGHING_SCALE_TYPE").InnerText
                 Dim aV() As String
                 aV = aas.Split(";")
-                If aV.Count > 0 Then
+                If aV.Count > 1 Then
                     Ini_File.Bilancia_Tipo = aV(0)
                     Ini_File.Bilancia_TipoNome = aV(1)
                 End If
@@ -223,7 +223,6 @@ Module Module_XML_FILE
                     ds.Tables(paragrafo).Rows(0).Item(opzione) = valore
                 Else
                     ds.Tables(paragrafo).Columns.Add(opzione)
-                    ds.Tables(paragrafo).Rows.Add(valore)
                     ds.Tables(paragrafo).Rows(0).Item(opzione) = valore
                 End If
 
@@ -288,7 +287,7 @@ Module Module_XML_FILE
         aa = Leggini_Ini_XML_Def(file_xml, "BILANCIA", "BILANCIA_TYPE", Ini_File.Bilancia_Tipo & ";" & Ini_File.Bilancia_TipoNome)
         Dim aV() As String
         aV = aa.Split(";")
-        If aV.Count > 0 Then
+        If aV.Count > 1 Then
             Ini_File.Bilancia_Tipo = aV(0)
             Ini_File.Bilancia_TipoNome = aV(1)
         End If

@@ -1,14 +1,14 @@
 -- STAND-IN for the Access language database Lingue.mdb: the build turns this file into an
 -- SQLite file with Debian's sqlite3 (see src/PKGPRINT.vbproj), which stubs/OleDb.vb reads.
--- A key that is already there is ignored on insert, so Salva_DB_Lingua neither fails nor adds a
--- second row. Empty texts are menu separators.
+-- A key that is already there makes the insert fail, as the table's unique index does in Access.
+-- Empty texts are menu separators.
 CREATE TABLE [language] (
     [winForm] TEXT,
     [Riferimento] TEXT,
     [Componente] TEXT,
     [ita] TEXT,
     [eng] TEXT,
-    UNIQUE ([winForm], [Riferimento], [Componente]) ON CONFLICT IGNORE
+    UNIQUE ([winForm], [Riferimento], [Componente])
 );
 BEGIN;
 INSERT INTO [language] ([winForm],[Riferimento],[Componente],[ita],[eng]) VALUES ('lingua','lingua','lingua','Italiano','English');

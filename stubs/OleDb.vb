@@ -4,7 +4,8 @@
 ' Mono.Data.Sqlite: the file is the connection string's "Data Source" (the language database,
 ' Lingue.mdb, is an SQLite file built from stubs/Lingue.sql). As in OleDb, parameters bind by
 ' position, whether the SQL marks them with ? or with @names: each one takes the name of the
-' marker at its place, so the SQL stays as it is given.
+' marker at its place, so the SQL stays as it is given. A row that breaks a UNIQUE key fails as
+' in Access, with SQLState 3022 (duplicate values in an index).
 
 Namespace Global.System.Data.OleDb
 
@@ -126,12 +127,30 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Function ExecuteNonQuery() As Integer
-            Return Comando_Sqlite().ExecuteNonQuery()
+            Try
+                Return Comando_Sqlite().ExecuteNonQuery()
+            Catch ex As SqliteException When ex.ErrorCode = SQLiteErrorCode.Constraint
+                Throw New OleDbException(ex.Message, "3022")
+            End Try
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
             If m_comando IsNot Nothing Then m_comando.Dispose()
             m_comando = Nothing
+        End Sub
+    End Class
+
+    Public Class OleDbError
+        Public Property SQLState As String
+    End Class
+
+    Public NotInheritable Class OleDbException
+        Inherits DbException
+        Public ReadOnly Property Errors As New List(Of OleDbError)
+
+        Friend Sub New(ByVal message As String, ByVal sqlState As String)
+            MyBase.New(message)
+            Errors.Add(New OleDbError With {.SQLState = sqlState})
         End Sub
     End Class
 

@@ -30,4 +30,22 @@ Friend Module Aiuto
         oggetto.GetType().GetMethod(metodo, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(oggetto, {e})
     End Sub
 
+    ''' <summary>
+    ''' Runs the step and closes each message box that it shows, so that a test meeting one fails
+    ''' instead of waiting for a click. Returns the boxes' titles.
+    ''' </summary>
+    Function Messaggi(ByVal passo As Action) As List(Of String)
+        Dim titoli As New List(Of String)
+        Using t As New Timer With {.Interval = 100}
+            AddHandler t.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If f.Modal Then titoli.Add(f.Text) : f.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            passo()
+        End Using
+        Return titoli
+    End Function
+
 End Module

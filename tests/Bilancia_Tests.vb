@@ -25,6 +25,33 @@ Public Class Bilancia_Tests
     End Sub
 
     <Fact>
+    Sub Comando_Con_Risposta_Restituisce_La_Risposta()
+        Dim server As New TcpListener(IPAddress.Loopback, 0)
+        server.Start()
+        Dim bilancia As New Threading.Thread(
+            Sub()
+                Using client As TcpClient = server.AcceptTcpClient()
+                    Dim s As NetworkStream = client.GetStream()
+                    Dim richiesta(99) As Byte
+                    s.Read(richiesta, 0, 100)
+                    Dim dati() As Byte = Text.Encoding.ASCII.GetBytes("ST,GS,  12.340kg,kg" & vbCrLf)
+                    s.Write(dati, 0, dati.Length)
+                End Using
+            End Sub)
+        bilancia.Start()
+        ' The call waits for a key on standard input at its end.
+        Console.SetIn(New StringReader(vbCr))
+        Dim risposta As String = ""
+        Try
+            Assert.Equal(0, TcpIp_Send_CMD_and_Wait_Data("127.0.0.1", CType(server.LocalEndpoint, IPEndPoint).Port, "P" & vbCrLf, risposta))
+            Assert.Equal("ST,GS,  12.340kg,kg" & vbCrLf, risposta)
+        Finally
+            bilancia.Join(5000)
+            server.Stop()
+        End Try
+    End Sub
+
+    <Fact>
     Sub Richiesta_Peso_Mostra_Peso_Stabile_E_Attendere_Se_Instabile()
         Dim server As New TcpListener(IPAddress.Loopback, 0)
         server.Start()
@@ -55,6 +82,14 @@ Public Class Bilancia_Tests
             Assert.Equal("", f.TextBox_Peso_Bilancia.Text)
             Assert.Equal(Messaggio_Label_Attendere, f.Label_TIPO_BILANCIA_MSG.Text)
             Assert.Equal(2, richieste)
+            ' With the scale gone each request shows the error, and the next one may start.
+            bilancia.Join(5000)
+            server.Stop()
+            Dim richiesta = Sub() Evento(f.Button_Bilancia_Richiesta_Peso_KG, "OnClick", EventArgs.Empty)
+            Assert.Equal({FormCaption_Errore, FormCaption_Errore}, Messaggi(Sub()
+                                                                                 richiesta()
+                                                                                 richiesta()
+                                                                             End Sub))
         Finally
             bilancia.Join(5000)
             server.Stop()

@@ -31,12 +31,36 @@ Public Class Lingua_Tests
     <Fact>
     Sub Salvataggio_Poi_Lettura()
         Database_Copia()
-        Assert.True(Salva_DB_Lingua("FormMain", "message", "Nuova_Voce_DEBUG", "ciao"))
-        Assert.True(Salva_DB_Lingua("FormMain", "message", "AskMessage_Exit_Program", "altro"))
+        Assert.True(Salva_DB_Lingua("FormMain", "message", "Nuova_Voce_DEBUG", "l'etichetta"))
+        ' A row that is already there is kept, with no error.
+        Dim salvata As Boolean
+        Assert.Empty(Messaggi(Sub() salvata = Salva_DB_Lingua("FormMain", "message", "AskMessage_Exit_Program", "altro")))
+        Assert.True(salvata)
         Dim cnn = OleDbConnection_DB_Lingue(Nothing)
-        Assert.Equal("ciao", Leggi_DB_Lingua(cnn, "FormMain", "message", "Nuova_Voce_DEBUG", "ita"))
+        Assert.Equal("l'etichetta", Leggi_DB_Lingua(cnn, "FormMain", "message", "Nuova_Voce_DEBUG", "ita"))
         Assert.Equal("Uscire dal Programma ?", Leggi_DB_Lingua(cnn, "FormMain", "message", "AskMessage_Exit_Program", "ita"))
         cnn.Close()
+        Ini_File = New Class_Ini_File_Campi
+    End Sub
+
+    <Fact>
+    Sub Testi_E_Messaggi_Senza_Traduzione_Restano()
+        Database_Copia()
+        Messaggi_Std_Init()
+        Dim f As New Form With {.Name = "Prova"}
+        Dim l As New Label With {.Name = "Etichetta", .Text = "Testo"}
+        f.Controls.Add(l)
+        ' Saved in the ita column alone: the eng column of these rows stays empty.
+        Form_Save_Messaggi(f)
+        Messaggi_Form_Std_Save(f)
+        Dim cnn = OleDbConnection_DB_Lingue(Nothing)
+        Assert.False(Form_Leggi_Messaggi(cnn, f, "eng"))
+        Assert.Equal("Testo", l.Text)
+        Assert.False(Messaggi_Form_Std_Read(cnn, f, "eng"))
+        Assert.Equal("Uscire dal Programma ?", AskMessage_Exit_Program)
+        cnn.Close()
+        f.Dispose()
+        Messaggi_Std_Init()
         Ini_File = New Class_Ini_File_Campi
     End Sub
 
