@@ -183,28 +183,28 @@ Module Module_XML_FILE
 
     End Sub
 
-#Region "Leggini e scrivini formato XML"
+#Region "Leggi e scrivi formato XML"
 
-    Public Function Leggini_Ini_XML(ByVal nomefile As String, ByVal paragrafo As String, ByVal opzione As String) As String
+    Public Function Leggi_Ini_XML(ByVal nomefile As String, ByVal paragrafo As String, ByVal opzione As String) As String
 
         Dim ds As System.Data.DataSet = New System.Data.DataSet
         Dim r As String = Nothing
         Dim ris As String = Nothing
 
-        Leggini_Ini_XML = ris
+        Leggi_Ini_XML = ris
 
         Try
             ds.ReadXml(nomefile)
             r = ds.Tables(paragrafo).Rows(0).Item(opzione)
         Catch ex As Exception
-            MessageBox.Show("Leggini_Ini_XML" & Chr(13) & ex.Message & Chr(13) & paragrafo & " - " & opzione)
+            MessageBox.Show("Leggi_Ini_XML" & Chr(13) & ex.Message & Chr(13) & paragrafo & " - " & opzione)
             r = Nothing
         End Try
         ds = Nothing
 
         ris = r
 
-        Leggini_Ini_XML = ris
+        Leggi_Ini_XML = ris
 
     End Function
 
@@ -248,13 +248,13 @@ Module Module_XML_FILE
 
     End Function
 
-    Public Function Leggini_Ini_XML_Def(ByVal nomefile As String, ByVal paragrafo As String, ByVal opzione As String, ByVal valore_def As String) As String
+    Public Function Leggi_Ini_XML_Def(ByVal nomefile As String, ByVal paragrafo As String, ByVal opzione As String, ByVal valore_def As String) As String
         Dim b As String = Nothing
         Dim ris As String = Nothing
 
-        Leggini_Ini_XML_Def = ris
+        Leggi_Ini_XML_Def = ris
 
-        b = Leggini_Ini_XML(nomefile, paragrafo, opzione)
+        b = Leggi_Ini_XML(nomefile, paragrafo, opzione)
         If IsNothing(b) Then
             Scrivi_Ini_XML(nomefile, paragrafo, opzione, valore_def)
             b = valore_def
@@ -262,7 +262,7 @@ Module Module_XML_FILE
 
         ris = b
 
-        Leggini_Ini_XML_Def = ris
+        Leggi_Ini_XML_Def = ris
 
     End Function
 
@@ -270,21 +270,21 @@ Module Module_XML_FILE
 
         Dim aa As String
 
-        Ini_File.nome_file_layout = Leggini_Ini_XML_Def(file_xml, "LAYOUT", "NAME_FILE_LAYOUT_LABEL", Ini_File.nome_file_layout)
-        Ini_File.nome_stampante_driver = Leggini_Ini_XML_Def(file_xml, "STAMPANTE", "NAME_PRINTER_WINDOWS", Ini_File.nome_stampante_driver)
-        Ini_File.consenti_salvataggio_selezione_nome_stampante = IIf(Leggini_Ini_XML_Def(file_xml, "OPZIONI_GENERALI", "CONSENTI_MODIFICA_SALVATAGGIO_SELEZIONE_NOME_STAMPANTE_LAYOUT", IIf(Ini_File.consenti_salvataggio_selezione_nome_stampante, "1", "0")), True, False)
-        Ini_File.s_File_Icona_App = Leggini_Ini_XML_Def(file_xml, "OPZIONI_GENERALI", "NAME_FILE_ICONA_APP", Ini_File.s_File_Icona_App)
-        Ini_File.s_file_Logo_App = Leggini_Ini_XML_Def(file_xml, "OPZIONI_GENERALI", "NAME_FILE_LOGO_APP", Ini_File.s_file_Logo_App)
+        Ini_File.nome_file_layout = Leggi_Ini_XML_Def(file_xml, "LAYOUT", "NAME_FILE_LAYOUT_LABEL", Ini_File.nome_file_layout)
+        Ini_File.nome_stampante_driver = Leggi_Ini_XML_Def(file_xml, "STAMPANTE", "NAME_PRINTER_WINDOWS", Ini_File.nome_stampante_driver)
+        Ini_File.consenti_salvataggio_selezione_nome_stampante = IIf(Leggi_Ini_XML_Def(file_xml, "OPZIONI_GENERALI", "CONSENTI_MODIFICA_SALVATAGGIO_SELEZIONE_NOME_STAMPANTE_LAYOUT", IIf(Ini_File.consenti_salvataggio_selezione_nome_stampante, "1", "0")), True, False)
+        Ini_File.s_File_Icona_App = Leggi_Ini_XML_Def(file_xml, "OPZIONI_GENERALI", "NAME_FILE_ICONA_APP", Ini_File.s_File_Icona_App)
+        Ini_File.s_file_Logo_App = Leggi_Ini_XML_Def(file_xml, "OPZIONI_GENERALI", "NAME_FILE_LOGO_APP", Ini_File.s_file_Logo_App)
 
-        Ini_File.File_Dati_Palletizzatori = Leggini_Ini_XML_Def(file_xml, "FASCIATORE_PALLET", "FILE_DATI_FASCIATORE", Ini_File.File_Dati_Palletizzatori)
-        Ini_File.Timer_Controllo_File_Pallet_msec = Val(Leggini_Ini_XML_Def(file_xml, "FASCIATORE_PALLET", "Timer_Check_File_FASCIATORE_msec", Ini_File.Timer_Controllo_File_Pallet_msec.ToString))
+        Ini_File.File_Dati_Palletizzatori = Leggi_Ini_XML_Def(file_xml, "FASCIATORE_PALLET", "FILE_DATI_FASCIATORE", Ini_File.File_Dati_Palletizzatori)
+        Ini_File.Timer_Controllo_File_Pallet_msec = Val(Leggi_Ini_XML_Def(file_xml, "FASCIATORE_PALLET", "Timer_Check_File_FASCIATORE_msec", Ini_File.Timer_Controllo_File_Pallet_msec.ToString))
 
-        Ini_File.File_Log = Leggini_Ini_XML_Def(file_xml, "LOG", "FILE_LOG", Ini_File.File_Log)
-        Ini_File.File_Log_MaxSizeLen_Bytes = Val(Leggini_Ini_XML_Def(file_xml, "LOG", "FILE_LOG_MAXSIZELEN_KBYTES", Ini_File.File_Log_MaxSizeLen_Bytes))
+        Ini_File.File_Log = Leggi_Ini_XML_Def(file_xml, "LOG", "FILE_LOG", Ini_File.File_Log)
+        Ini_File.File_Log_MaxSizeLen_Bytes = Val(Leggi_Ini_XML_Def(file_xml, "LOG", "FILE_LOG_MAXSIZELEN_KBYTES", Ini_File.File_Log_MaxSizeLen_Bytes))
 
-        Ini_File.Bilancia_IP = Leggini_Ini_XML_Def(file_xml, "BILANCIA", "BILANCIA_IP", Ini_File.Bilancia_IP)
-        Ini_File.Bilancia_Porta = Leggini_Ini_XML_Def(file_xml, "BILANCIA", "BILANCIA_IP_PORT", Ini_File.Bilancia_Porta)
-        aa = Leggini_Ini_XML_Def(file_xml, "BILANCIA", "BILANCIA_TYPE", Ini_File.Bilancia_Tipo & ";" & Ini_File.Bilancia_TipoNome)
+        Ini_File.Bilancia_IP = Leggi_Ini_XML_Def(file_xml, "BILANCIA", "BILANCIA_IP", Ini_File.Bilancia_IP)
+        Ini_File.Bilancia_Porta = Leggi_Ini_XML_Def(file_xml, "BILANCIA", "BILANCIA_IP_PORT", Ini_File.Bilancia_Porta)
+        aa = Leggi_Ini_XML_Def(file_xml, "BILANCIA", "BILANCIA_TYPE", Ini_File.Bilancia_Tipo & ";" & Ini_File.Bilancia_TipoNome)
         Dim aV() As String
         aV = aa.Split(";")
         If aV.Count > 1 Then
@@ -292,24 +292,24 @@ Module Module_XML_FILE
             Ini_File.Bilancia_TipoNome = aV(1)
         End If
 
-        Ini_File.Bilancia_Intervallo_Interrogazione_msec = Leggini_Ini_XML_Def(file_xml, "BILANCIA", "Bilancia_Timer_Check_msec", Ini_File.Bilancia_Intervallo_Interrogazione_msec)
-        aa = Leggini_Ini_XML_Def(file_xml, "BILANCIA", "Bilancia_Change_Value", IIf(Ini_File.Bilancia_Modifica_Valore, "1", "0"))
+        Ini_File.Bilancia_Intervallo_Interrogazione_msec = Leggi_Ini_XML_Def(file_xml, "BILANCIA", "Bilancia_Timer_Check_msec", Ini_File.Bilancia_Intervallo_Interrogazione_msec)
+        aa = Leggi_Ini_XML_Def(file_xml, "BILANCIA", "Bilancia_Change_Value", IIf(Ini_File.Bilancia_Modifica_Valore, "1", "0"))
         Ini_File.Bilancia_Modifica_Valore = IIf(aa = "1", True, False)
 
-        Ini_File.File_Contatore_Pallet_CFG = Leggini_Ini_XML_Def(file_xml, "PALLET", "FILE_COUNTER_PALLET", Ini_File.File_Contatore_Pallet_CFG)
-        Ini_File.Contatore_formato = Leggini_Ini_XML_Def(file_xml, "PALLET", "COUNTER_FORMAT", Ini_File.Contatore_formato)
+        Ini_File.File_Contatore_Pallet_CFG = Leggi_Ini_XML_Def(file_xml, "PALLET", "FILE_COUNTER_PALLET", Ini_File.File_Contatore_Pallet_CFG)
+        Ini_File.Contatore_formato = Leggi_Ini_XML_Def(file_xml, "PALLET", "COUNTER_FORMAT", Ini_File.Contatore_formato)
 
-        Ini_File.Pallet_STD_Dimensione_W = Leggini_Ini_XML_Def(file_xml, "PALLET", "Pallet_STD_W", Ini_File.Pallet_STD_Dimensione_W)
-        Ini_File.Pallet_STD_Dimensione_L = Leggini_Ini_XML_Def(file_xml, "PALLET", "Pallet_STD_L", Ini_File.Pallet_STD_Dimensione_L)
-        Ini_File.Pallet_Volume_Formattazione = Leggini_Ini_XML_Def(file_xml, "PALLET", "Pallet_Volume_Format", Ini_File.Pallet_Volume_Formattazione)
+        Ini_File.Pallet_STD_Dimensione_W = Leggi_Ini_XML_Def(file_xml, "PALLET", "Pallet_STD_W", Ini_File.Pallet_STD_Dimensione_W)
+        Ini_File.Pallet_STD_Dimensione_L = Leggi_Ini_XML_Def(file_xml, "PALLET", "Pallet_STD_L", Ini_File.Pallet_STD_Dimensione_L)
+        Ini_File.Pallet_Volume_Formattazione = Leggi_Ini_XML_Def(file_xml, "PALLET", "Pallet_Volume_Format", Ini_File.Pallet_Volume_Formattazione)
 
-        Ini_File.Debug_On = IIf(Leggini_Ini_XML_Def(file_xml, "DEBUG", "DEBUG_ON", IIf(Ini_File.Debug_On, "1", "0")) = "1", True, False)
+        Ini_File.Debug_On = IIf(Leggi_Ini_XML_Def(file_xml, "DEBUG", "DEBUG_ON", IIf(Ini_File.Debug_On, "1", "0")) = "1", True, False)
 
-        Ini_File.n_copie_etichette_def = Leggini_Ini_XML_Def(file_xml, "OPZIONI_GENERALI", "N_Copy_Labels_Def", Ini_File.n_copie_etichette_def)
+        Ini_File.n_copie_etichette_def = Leggi_Ini_XML_Def(file_xml, "OPZIONI_GENERALI", "N_Copy_Labels_Def", Ini_File.n_copie_etichette_def)
 
-        Ini_File.password = Leggini_Ini_XML_Def(file_xml, "OPZIONI_GENERALI", "PASSWORD", Ini_File.password)
+        Ini_File.password = Leggi_Ini_XML_Def(file_xml, "OPZIONI_GENERALI", "PASSWORD", Ini_File.password)
 
-        Ini_File.Layout_Format_Qty_Label_Copy = Leggini_Ini_XML_Def(file_xml, "FILE_LAYOUT", "Layout_Format_Qty_Label_Copy", Ini_File.Layout_Format_Qty_Label_Copy)
+        Ini_File.Layout_Format_Qty_Label_Copy = Leggi_Ini_XML_Def(file_xml, "FILE_LAYOUT", "Layout_Format_Qty_Label_Copy", Ini_File.Layout_Format_Qty_Label_Copy)
 
 
         Return True
