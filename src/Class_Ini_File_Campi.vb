@@ -18,7 +18,7 @@ Public Class Class_Ini_File_Campi
     Public File_Dati_Palletizzatori_struttura_campi As String = "id,data,ora,ip,altezza_cm"
 
     Public File_Log As String = AppPath() & "\PKG_PRINT.log"
-    Public File_Log_MaxSizeLen_Bytes As Long = 500
+    Public File_Log_MaxSizeLen_KBytes As Long = 500
 
     Public Bilancia_IP As String = "127.0.0.1"
     Public Bilancia_Porta As Integer = 4001

@@ -189,7 +189,7 @@ Partial Public Class FormMain
         Stampa_Info_Aggiorna()
         ToolStripStatusLingua.Text = Ini_File.Lingua
         ToolStripStatusFlagSalvaScelte.Enabled = Ini_File.consenti_salvataggio_selezione_nome_stampante
-        ToolStripStatusLabel_LogFileOn.Enabled = Ini_File.File_Log_MaxSizeLen_Bytes >= 0
+        ToolStripStatusLabel_LogFileOn.Enabled = Ini_File.File_Log_MaxSizeLen_KBytes >= 0
 
         Label_TIPO_BILANCIA_MSG.Text = String.Format(Messaggio_Label_TIPO_BILANCIA_MSG, Ini_File.Bilancia_Tipo, Ini_File.Bilancia_TipoNome)
         Contatore_Pallet.Leggi()

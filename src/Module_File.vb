@@ -126,11 +126,11 @@ Module Module_File
             File_Len = info_file.Length
         End If
     End Function
-    '''see Ini_File.File_Log_MaxSizeLen_Bytes to trash file log when max size is reached
+    '''see Ini_File.File_Log_MaxSizeLen_KBytes to trash file log when max size is reached
     Public Function LogFile_Scrivi(nomefile As String, messaggio As String, Optional flg_stato As Integer = 0) As Boolean
         LogFile_Scrivi = True
         ' A negative limit turns logging off entirely.
-        If Ini_File.File_Log_MaxSizeLen_Bytes < 0 Then
+        If Ini_File.File_Log_MaxSizeLen_KBytes < 0 Then
             Exit Function
         End If
         Dim riga_log As String
@@ -139,7 +139,7 @@ Module Module_File
         riga_log = Format(Now(), "dd/MM/yyyy") & ";" & Format(Now(), "HH:mm:ss") & ";" & flg_stato & ";" & messaggio & vbCrLf
         ' The size is divided by 1000, so the limit is compared in thousands of bytes. For
         ' example, a limit of 500 rotates the log once it passes 500,000 bytes.
-        If File_Len(nomefile) / 1000.0 > Ini_File.File_Log_MaxSizeLen_Bytes Then
+        If File_Len(nomefile) / 1000.0 > Ini_File.File_Log_MaxSizeLen_KBytes Then
             ' Only a bare name is built, e.g. "app.log" becomes "app.BAK". File_Rinomina keeps it
             ' in the same folder and replaces any earlier backup, so only one backup exists.
             Dim file_dest As String = Path.GetFileNameWithoutExtension(nomefile) & ".BAK"

@@ -42,7 +42,7 @@ Module Module_XML_FILE
                 Ini_File.File_Dati_Palletizzatori_struttura_campi = node.Item("FILE_DATA_WRAPPER_STRUCT_RECORD").InnerText
 
                 Ini_File.File_Log = node.Item("FILE_LOG").InnerText
-                Ini_File.File_Log_MaxSizeLen_Bytes = Val(node.Item("FILE_LOG_MAXSIZELEN_KBYTES").InnerText)
+                Ini_File.File_Log_MaxSizeLen_KBytes = Val(node.Item("FILE_LOG_MAXSIZELEN_KBYTES").InnerText)
 
                 Ini_File.Bilancia_IP = node.Item("WEIGHING_SCALE_IP").InnerText
                 Ini_File.Bilancia_Porta = node.Item("WEIGHING_SCALE_IP_PORT").InnerText
@@ -128,7 +128,7 @@ Module Module_XML_FILE
             createNode(Ini_File.File_Dati_Palletizzatori_struttura_campi, "FILE_DATA_WRAPPER_STRUCT_RECORD", writer)
 
             createNode(Ini_File.File_Log, "FILE_LOG", writer)
-            createNode(Ini_File.File_Log_MaxSizeLen_Bytes, "FILE_LOG_MAXSIZELEN_KBYTES", writer)
+            createNode(Ini_File.File_Log_MaxSizeLen_KBytes, "FILE_LOG_MAXSIZELEN_KBYTES", writer)
 
             createNode(Ini_File.Bilancia_IP, "WEIGHING_SCALE_IP", writer)
             createNode(Ini_File.Bilancia_Porta, "WEIGHING_SCALE_IP_PORT", writer)
@@ -280,7 +280,7 @@ Module Module_XML_FILE
         Ini_File.Timer_Controllo_File_Pallet_msec = Val(Leggi_Ini_XML_Def(file_xml, "FASCIATORE_PALLET", "Timer_Check_File_FASCIATORE_msec", Ini_File.Timer_Controllo_File_Pallet_msec.ToString))
 
         Ini_File.File_Log = Leggi_Ini_XML_Def(file_xml, "LOG", "FILE_LOG", Ini_File.File_Log)
-        Ini_File.File_Log_MaxSizeLen_Bytes = Val(Leggi_Ini_XML_Def(file_xml, "LOG", "FILE_LOG_MAXSIZELEN_KBYTES", Ini_File.File_Log_MaxSizeLen_Bytes))
+        Ini_File.File_Log_MaxSizeLen_KBytes = Val(Leggi_Ini_XML_Def(file_xml, "LOG", "FILE_LOG_MAXSIZELEN_KBYTES", Ini_File.File_Log_MaxSizeLen_KBytes))
 
         Ini_File.Bilancia_IP = Leggi_Ini_XML_Def(file_xml, "BILANCIA", "BILANCIA_IP", Ini_File.Bilancia_IP)
         Ini_File.Bilancia_Porta = Leggi_Ini_XML_Def(file_xml, "BILANCIA", "BILANCIA_IP_PORT", Ini_File.Bilancia_Porta)
