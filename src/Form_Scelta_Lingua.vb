@@ -232,9 +232,9 @@ Public Class Form_Scelta_Lingua
 
         For i = 0 To UBound(stringa)
             campi = stringa(i).Split(","c)
-            If campi(0).ToString <> "" Then
-                ComboBox_Sel_Lingua.Items.Add(campi(0).ToString & " - " & campi(1).ToString)
-                lingue = lingue & campi(0).ToString & Chr(13)
+            If campi(0) <> "" Then
+                ComboBox_Sel_Lingua.Items.Add(campi(0) & " - " & campi(1))
+                lingue = lingue & campi(0) & Chr(13)
             End If
         Next
 

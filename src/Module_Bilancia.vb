@@ -15,7 +15,7 @@ Module Module_Bilancia
         If a_val_splitted.Count < 4 Then
         Else
             ' The reading is stable only when field 0 ends with "ST".
-            peso_corrente.peso_stabile = IIf(a_val_splitted(0).Substring(a_val_splitted(0).Length - 2, 2) = "ST", True, False)
+            peso_corrente.peso_stabile = (a_val_splitted(0).Substring(a_val_splitted(0).Length - 2, 2) = "ST")
             ' Drops the last 2 characters of field 2 (the unit suffix). A field shorter than 2
             ' characters throws.
             peso_corrente.peso = LTrim(a_val_splitted(2).Substring(0, a_val_splitted(2).Length - 2))

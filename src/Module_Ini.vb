@@ -74,7 +74,7 @@ Module Module_Ini
             End If
             Throw New System.Exception(errorMsg)
         End If
-        Return IIf(ris = 0, False, True)
+        Return ris <> 0
     End Function
 #End Region ' #COMPATIBILITà VISTA/W7...
 

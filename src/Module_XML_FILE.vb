@@ -23,7 +23,7 @@ Module Module_XML_FILE
 
             For Each node In nodes
                 aas = node.Item("DEBUG_ON").InnerText
-                Ini_File.Debug_On = IIf(aas = "1", True, False)
+                Ini_File.Debug_On = (aas = "1")
 
                 Ini_File.File_Storico_Etichette_Stampate = node.Item("FILE_DATA_PRINTED_LABELS").InnerText
                 Ini_File.File_Storico_Etichette_Stampate_Separatore = node.Item("FILE_DATA_PRINTED_LABELS_DELIMITED").InnerText
@@ -31,7 +31,7 @@ Module Module_XML_FILE
                 aas = node.Item("NAME_FILE_LAYOUT_LABEL").InnerText
                 If aas <> "" Then Ini_File.nome_file_layout = aas
                 Ini_File.nome_stampante_driver = node.Item("NAME_PRINTER_WINDOWS").InnerText
-                Ini_File.consenti_salvataggio_selezione_nome_stampante = IIf(node.Item("SAVE_LAYOUT_PRINTER_SET").InnerText = "1", True, False)
+                Ini_File.consenti_salvataggio_selezione_nome_stampante = (node.Item("SAVE_LAYOUT_PRINTER_SET").InnerText = "1")
 
                 aas = node.Item("NAME_FILE_ICONA_APP").InnerText
                 If aas <> "" Then Ini_File.s_File_Icona_App = aas
@@ -54,7 +54,7 @@ Module Module_XML_FILE
                     Ini_File.Bilancia_TipoNome = aV(1)
                 End If
                 Ini_File.Bilancia_Intervallo_Interrogazione_msec = node.Item("WEIGHING_SCALE_TIMER_CHECK_MSEC").InnerText
-                Ini_File.Bilancia_Modifica_Valore = IIf(node.Item("WEIGHING_SCALE_CHANGE_VALUE").InnerText = "1", True, False)
+                Ini_File.Bilancia_Modifica_Valore = (node.Item("WEIGHING_SCALE_CHANGE_VALUE").InnerText = "1")
                 Ini_File.Bilancia_Valore_FORMAT = node.Item("WEIGHING_SCALE_VALUE_FORMAT").InnerText
 
                 aas = node.Item("FILE_COUNTER_PALLET").InnerText
@@ -70,7 +70,7 @@ Module Module_XML_FILE
                 Ini_File.password = node.Item("PASSWORD").InnerText
                 Ini_File.Lingua = node.Item("LANGUAGE").InnerText
                 Ini_File.Liste_Lingue_Disponibili = node.Item("LANGUAGE_AVAILABLE").InnerText
-                Ini_File.Edit_Field_No_Clear = IIf(node.Item("EDIT_FIELD_NO_CLEAR").InnerText = "1", True, False)
+                Ini_File.Edit_Field_No_Clear = (node.Item("EDIT_FIELD_NO_CLEAR").InnerText = "1")
                 Ini_File.Layout_Format_Qty_Label_Copy = node.Item("Layout_Format_Qty_Label_Copy").InnerText
             Next
 
@@ -147,7 +147,7 @@ Module Module_XML_FILE
             createNode(Ini_File.Pallet_Volume_Formattazione, "PALLET_VOLUME_FORMAT", writer)
 
             createNode(Ini_File.n_copie_etichette_def.ToString, "N_COPY_LABELS_DEF", writer)
-            createNode(Ini_File.password.ToString, "PASSWORD", writer)
+            createNode(Ini_File.password, "PASSWORD", writer)
             createNode(Ini_File.Lingua, "LANGUAGE", writer)
             createNode(Ini_File.Liste_Lingue_Disponibili, "LANGUAGE_AVAILABLE", writer)
             createNode(IIf(Ini_File.Edit_Field_No_Clear, "1", "0"), "EDIT_FIELD_NO_CLEAR", writer)
@@ -294,7 +294,7 @@ Module Module_XML_FILE
 
         Ini_File.Bilancia_Intervallo_Interrogazione_msec = Leggi_Ini_XML_Def(file_xml, "BILANCIA", "Bilancia_Timer_Check_msec", Ini_File.Bilancia_Intervallo_Interrogazione_msec)
         aa = Leggi_Ini_XML_Def(file_xml, "BILANCIA", "Bilancia_Change_Value", IIf(Ini_File.Bilancia_Modifica_Valore, "1", "0"))
-        Ini_File.Bilancia_Modifica_Valore = IIf(aa = "1", True, False)
+        Ini_File.Bilancia_Modifica_Valore = (aa = "1")
 
         Ini_File.File_Contatore_Pallet_CFG = Leggi_Ini_XML_Def(file_xml, "PALLET", "FILE_COUNTER_PALLET", Ini_File.File_Contatore_Pallet_CFG)
         Ini_File.Contatore_formato = Leggi_Ini_XML_Def(file_xml, "PALLET", "COUNTER_FORMAT", Ini_File.Contatore_formato)
@@ -303,7 +303,7 @@ Module Module_XML_FILE
         Ini_File.Pallet_STD_Dimensione_L = Leggi_Ini_XML_Def(file_xml, "PALLET", "Pallet_STD_L", Ini_File.Pallet_STD_Dimensione_L)
         Ini_File.Pallet_Volume_Formattazione = Leggi_Ini_XML_Def(file_xml, "PALLET", "Pallet_Volume_Format", Ini_File.Pallet_Volume_Formattazione)
 
-        Ini_File.Debug_On = IIf(Leggi_Ini_XML_Def(file_xml, "DEBUG", "DEBUG_ON", IIf(Ini_File.Debug_On, "1", "0")) = "1", True, False)
+        Ini_File.Debug_On = (Leggi_Ini_XML_Def(file_xml, "DEBUG", "DEBUG_ON", IIf(Ini_File.Debug_On, "1", "0")) = "1")
 
         Ini_File.n_copie_etichette_def = Leggi_Ini_XML_Def(file_xml, "OPZIONI_GENERALI", "N_Copy_Labels_Def", Ini_File.n_copie_etichette_def)
 
