@@ -482,7 +482,7 @@ Partial Public Class FormMain
         If Not Integer.TryParse(TextBox_N_Etichette.Text, n_copie) OrElse n_copie < 1 Then
             Stampa_Controlla = Label_N_Etichette.Text & " " & TextBox_N_Etichette.Text
         ElseIf Not File_Exist(Ini_File.nome_file_layout) Then
-            Stampa_Controlla = "File Non Found !!" & Chr(13) & Ini_File.nome_file_layout
+            Stampa_Controlla = "File Non Found !!" & vbCr & Ini_File.nome_file_layout
         ElseIf ComboBox_StampanteSel.Text = "" OrElse Not Chk_Printer(ComboBox_StampanteSel.Text) Then
             Stampa_Controlla = Label_Printer.Text & " " & ComboBox_StampanteSel.Text
         End If

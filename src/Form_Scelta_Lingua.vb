@@ -59,7 +59,7 @@ Public Class Form_Scelta_Lingua
         ret = ok
 
         If Not Module_File.File_Exist(Module_XML_FILE.Ini_File.Lingue_NomeDatabase) Then
-            MsgBox("File Non Found !!" & Chr(13) & Module_XML_FILE.Ini_File.Lingue_NomeDatabase, MsgBoxStyle.OkOnly, "Error")
+            MsgBox("File Non Found !!" & vbCr & Module_XML_FILE.Ini_File.Lingue_NomeDatabase, MsgBoxStyle.OkOnly, "Error")
             Return (ret)
         End If
 
@@ -92,7 +92,7 @@ Public Class Form_Scelta_Lingua
         lingua = str_lingua
 
         If Not Module_File.File_Exist(Module_XML_FILE.Ini_File.Lingue_NomeDatabase) Then
-            MsgBox("File Non Found !!" & Chr(13) & Module_XML_FILE.Ini_File.Lingue_NomeDatabase, MsgBoxStyle.OkOnly, "Error")
+            MsgBox("File Non Found !!" & vbCr & Module_XML_FILE.Ini_File.Lingue_NomeDatabase, MsgBoxStyle.OkOnly, "Error")
             Return (ret)
         End If
 
@@ -136,7 +136,7 @@ Public Class Form_Scelta_Lingua
         Dim ok As Boolean
 
         If Not Module_File.File_Exist(Module_XML_FILE.Ini_File.Lingue_NomeDatabase) Then
-            MsgBox("File Non Found !!" & Chr(13) & Module_XML_FILE.Ini_File.Lingue_NomeDatabase, MsgBoxStyle.OkOnly, "Error")
+            MsgBox("File Non Found !!" & vbCr & Module_XML_FILE.Ini_File.Lingue_NomeDatabase, MsgBoxStyle.OkOnly, "Error")
             Return
         End If
 
@@ -172,9 +172,9 @@ Public Class Form_Scelta_Lingua
         ComboBox_Sel_Lingua.Text = m_lingua_scelta
 
         lingue = Set_ComboBox(m_lista_lingue)
-        ' Codes end in Chr(13), so "en" does not match "eng". An unknown choice falls back to
+        ' Codes end in vbCr, so "en" does not match "eng". An unknown choice falls back to
         ' "eng", but an empty one matches whenever the list has a code.
-        If InStr(lingue, m_lingua_scelta & Chr(13)) = 0 Then ComboBox_Sel_Lingua.Text = "eng"
+        If InStr(lingue, m_lingua_scelta & vbCr) = 0 Then ComboBox_Sel_Lingua.Text = "eng"
 
         ' This is the bare code, not the "code - name" item.
         lingua = ComboBox_Sel_Lingua.Text
@@ -212,7 +212,7 @@ Public Class Form_Scelta_Lingua
     ''' <summary>
     ''' Records are "code,name" separated by "|", and blank codes are skipped. Any record with a
     ''' code needs a comma, or campi(1) throws. Example: "eng,English|ita,Italiano" returns "eng"
-    ''' &amp; Chr(13) &amp; "ita" &amp; Chr(13).
+    ''' &amp; vbCr &amp; "ita" &amp; vbCr.
     ''' </summary>
     Function Set_ComboBox(ByVal lista As String) As String
         Dim stringa() As String
@@ -234,7 +234,7 @@ Public Class Form_Scelta_Lingua
             campi = stringa(i).Split(","c)
             If campi(0) <> "" Then
                 ComboBox_Sel_Lingua.Items.Add(campi(0) & " - " & campi(1))
-                lingue = lingue & campi(0) & Chr(13)
+                lingue = lingue & campi(0) & vbCr
             End If
         Next
 

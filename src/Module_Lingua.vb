@@ -180,7 +180,7 @@ Module Module_Lingua
         Catch ex As Exception
             ' If ExecuteReader fails, rs stays Nothing, reading is skipped and the connection is
             ' still closed below.
-            MsgBox("Error" & ex.Message.GetHashCode & Chr(13) & ex.Message & vbCrLf & vbCrLf & str_sql, MsgBoxStyle.Critical, "DB_Lingua_Lista_Campi_Lingue")
+            MsgBox("Error" & ex.Message.GetHashCode & vbCr & ex.Message & vbCrLf & vbCrLf & str_sql, MsgBoxStyle.Critical, "DB_Lingua_Lista_Campi_Lingue")
         End Try
 
         If Not IsNothing(rs) Then
@@ -198,7 +198,7 @@ Module Module_Lingua
                 Next k_riga
                 rs.Close()
             Catch ex As Exception
-                MsgBox("Error" & ex.Message.GetHashCode & Chr(13) & ex.Message & vbCrLf & vbCrLf & str_sql, MsgBoxStyle.Critical, "DB_Lingua_Lista_Campi_Lingue")
+                MsgBox("Error" & ex.Message.GetHashCode & vbCr & ex.Message & vbCrLf & vbCrLf & str_sql, MsgBoxStyle.Critical, "DB_Lingua_Lista_Campi_Lingue")
             End Try
         End If
         cnn.Close()
@@ -326,7 +326,7 @@ Module Module_Lingua
                 FLG_Parameter_Exist = True
             Else
                 FLG_OK = False
-                MsgBox("Error" & ex.Message.GetHashCode & Chr(13) & ex.Message & vbCrLf & vbCrLf & str_sql, MsgBoxStyle.Critical, "Salva_DB_Lingua (Insert)")
+                MsgBox("Error" & ex.Message.GetHashCode & vbCr & ex.Message & vbCrLf & vbCrLf & str_sql, MsgBoxStyle.Critical, "Salva_DB_Lingua (Insert)")
             End If
         End Try
 
@@ -334,7 +334,7 @@ Module Module_Lingua
             Try
             Catch ex As Exception
                 FLG_OK = False
-                MsgBox("Error" & ex.Message.GetHashCode & Chr(13) & ex.Message & vbCrLf & vbCrLf & str_sql, MsgBoxStyle.Critical, "Salva_DB_Lingua (Update)")
+                MsgBox("Error" & ex.Message.GetHashCode & vbCr & ex.Message & vbCrLf & vbCrLf & str_sql, MsgBoxStyle.Critical, "Salva_DB_Lingua (Update)")
             End Try
         End If
 
@@ -505,7 +505,7 @@ Module Module_Lingua
             cnn = New System.Data.OleDb.OleDbConnection(str_cnn_db)
             cnn.Open()
         Catch ex As Exception
-            MsgBox("Error" & ex.Message.GetHashCode & Chr(13) & ex.Message & vbCrLf & vbCrLf & str_cnn_db, MsgBoxStyle.Critical, "Leggi_DB_Lingua (Open Connect)")
+            MsgBox("Error" & ex.Message.GetHashCode & vbCr & ex.Message & vbCrLf & vbCrLf & str_cnn_db, MsgBoxStyle.Critical, "Leggi_DB_Lingua (Open Connect)")
         End Try
         Return cnn
 
@@ -557,7 +557,7 @@ Module Module_Lingua
         Try
             rs = cmd.ExecuteReader
         Catch ex As Exception
-            MsgBox("Error" & ex.Message.GetHashCode & Chr(13) & ex.Message & vbCrLf & vbCrLf & str_sql, MsgBoxStyle.Critical, "Leggi_DB_Lingua (" & str_campo_lingua_sel & ")")
+            MsgBox("Error" & ex.Message.GetHashCode & vbCr & ex.Message & vbCrLf & vbCrLf & str_sql, MsgBoxStyle.Critical, "Leggi_DB_Lingua (" & str_campo_lingua_sel & ")")
         End Try
 
 
@@ -575,9 +575,9 @@ Module Module_Lingua
                 If str_messaggio_lingua_str <> "" Then
                     ' Components whose name contains DEBUG, in any case, are looked up silently.
                     If Not (InStr(UCase(str_component), "DEBUG") > 0) Then
-                        str_messaggio_lingua_str = "Attention" & Chr(13) & "Not Found on DATABASE Language" & Chr(13) & _
-                                                   DB_TABELLA_LINGUA_FLD_WINFORM & "=" & Apici_Doppi(str_form) & Chr(13) & _
-                                                   DB_TABELLA_LINGUA_FLD_RIFERIMENTO & "=" & Apici_Doppi(str_rif) & Chr(13) & _
+                        str_messaggio_lingua_str = "Attention" & vbCr & "Not Found on DATABASE Language" & vbCr & _
+                                                   DB_TABELLA_LINGUA_FLD_WINFORM & "=" & Apici_Doppi(str_form) & vbCr & _
+                                                   DB_TABELLA_LINGUA_FLD_RIFERIMENTO & "=" & Apici_Doppi(str_rif) & vbCr & _
                                                    DB_TABELLA_LINGUA_FLD_COMPONENTE & "=" & Apici_Doppi(str_component)
 
                         MsgBox(str_messaggio_lingua_str, MsgBoxStyle.Critical, "Leggi_DB_Lingua Fld (" & str_campo_lingua_sel & ")")
@@ -585,7 +585,7 @@ Module Module_Lingua
                 End If
             Catch ex As Exception
                 rs.Close()
-                MsgBox("Error" & ex.Message.GetHashCode & Chr(13) & ex.Message & vbCrLf & vbCrLf & str_sql, MsgBoxStyle.Critical, "Leggi_DB_Lingua Fld (" & str_campo_lingua_sel & ")")
+                MsgBox("Error" & ex.Message.GetHashCode & vbCr & ex.Message & vbCrLf & vbCrLf & str_sql, MsgBoxStyle.Critical, "Leggi_DB_Lingua Fld (" & str_campo_lingua_sel & ")")
             End Try
         Else
             ' rs is Nothing only when ExecuteReader failed above.

@@ -71,7 +71,7 @@ Module Module_Utility
         TexBox_Only_Numeric = False
         ' Passing 46 yields the system separator: "," when Sep is 44, otherwise ".".
         Dim a As Integer = Set_Carattere_Separatore_Decimale(46)
-        If carattere = Chr(8) Then '<-cancella
+        If carattere = vbBack Then '<-cancella
         ElseIf Char.IsNumber(carattere) Or (flg_decimale_accettato And carattere = Chr(a)) Then
         Else
             TexBox_Only_Numeric = True

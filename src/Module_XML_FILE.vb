@@ -78,7 +78,7 @@ Module Module_XML_FILE
 
             a_risposta = True
         Catch ex As Exception
-            MessageBox.Show("Leggi_XML()" & file_xml & Chr(13) & ex.Message)
+            MessageBox.Show("Leggi_XML()" & file_xml & vbCr & ex.Message)
         End Try
 
         Leggi_XML = a_risposta
@@ -161,7 +161,7 @@ Module Module_XML_FILE
             writer = Nothing
 
         Catch ex As Exception
-            MessageBox.Show("Scrivi_XML" & Chr(13) & ex.Message)
+            MessageBox.Show("Scrivi_XML" & vbCr & ex.Message)
         End Try
 
     End Sub
@@ -171,13 +171,13 @@ Module Module_XML_FILE
         Try
             If System.IO.File.Exists(file_xml) Then
                 If Leggi_XML(file_xml) = False Then
-                    If MessageBox.Show("Ricreare File Configurazione ?" & Chr(13) & file_xml, "Attenzione", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then Call Scrivi_XML(file_xml)
+                    If MessageBox.Show("Ricreare File Configurazione ?" & vbCr & file_xml, "Attenzione", MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then Call Scrivi_XML(file_xml)
                 End If
             Else
                 Call Scrivi_XML(file_xml)
             End If
         Catch ex As Exception
-            MessageBox.Show("Leggi_XML_Configurazione" & Chr(13) & ex.Message)
+            MessageBox.Show("Leggi_XML_Configurazione" & vbCr & ex.Message)
         End Try
 
 
@@ -197,7 +197,7 @@ Module Module_XML_FILE
             ds.ReadXml(nomefile)
             r = ds.Tables(paragrafo).Rows(0).Item(opzione)
         Catch ex As Exception
-            MessageBox.Show("Leggi_Ini_XML" & Chr(13) & ex.Message & Chr(13) & paragrafo & " - " & opzione)
+            MessageBox.Show("Leggi_Ini_XML" & vbCr & ex.Message & vbCr & paragrafo & " - " & opzione)
             r = Nothing
         End Try
         ds = Nothing
