@@ -53,14 +53,10 @@ Public Class Form_Scelta_Lingua
     Public Function Messaggi_Form_Lingue_Save(ByVal f As Form) As Boolean
 
         Dim ok As Boolean = False
-        Dim ret As Boolean
-
-
-        ret = ok
 
         If Not Module_File.File_Exist(Module_XML_FILE.Ini_File.Lingue_NomeDatabase) Then
             MsgBox("File Non Found !!" & vbCr & Module_XML_FILE.Ini_File.Lingue_NomeDatabase, MsgBoxStyle.OkOnly, "Error")
-            Return (ret)
+            Return ok
         End If
 
         ok = Module_Lingua.Salva_DB_Lingua(f.Name, "message", "MessaggioLinguaNonDisponibile", MessaggioLinguaNonDisponibile)
@@ -70,9 +66,7 @@ Public Class Form_Scelta_Lingua
             ok = Module_Lingua.Salva_DB_Lingua(f.Name, "message", "MessaggioRiavviaProgramma", MessaggioRiavviaProgramma)
         End If
 
-        ret = ok
-
-        Return (ret)
+        Return ok
     End Function
 
 
@@ -83,31 +77,23 @@ Public Class Form_Scelta_Lingua
     Public Function Messaggi_Form_Lingue_Read(ByVal cnn As OleDbConnection, ByVal f As Form, ByVal str_lingua As String) As Boolean
 
         Dim ok As Boolean = False
-        Dim lingua As String
-        Dim ret As Boolean
         Dim stringa As String
-
-        ret = ok
-
-        lingua = str_lingua
 
         If Not Module_File.File_Exist(Module_XML_FILE.Ini_File.Lingue_NomeDatabase) Then
             MsgBox("File Non Found !!" & vbCr & Module_XML_FILE.Ini_File.Lingue_NomeDatabase, MsgBoxStyle.OkOnly, "Error")
-            Return (ret)
+            Return ok
         End If
 
-        stringa = Module_Lingua.Leggi_DB_Lingua(cnn, f.Name, "message", "MessaggioLinguaNonDisponibile", lingua)
+        stringa = Module_Lingua.Leggi_DB_Lingua(cnn, f.Name, "message", "MessaggioLinguaNonDisponibile", str_lingua)
         If Not IsNothing(stringa) Then
             MessaggioLinguaNonDisponibile = stringa
-            AskMessage_Conferma_Lingua = Module_Lingua.Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Conferma_Lingua", lingua)
-            MessaggioRiavviaProgramma = Module_Lingua.Leggi_DB_Lingua(cnn, f.Name, "message", "MessaggioRiavviaProgramma", lingua)
+            AskMessage_Conferma_Lingua = Module_Lingua.Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Conferma_Lingua", str_lingua)
+            MessaggioRiavviaProgramma = Module_Lingua.Leggi_DB_Lingua(cnn, f.Name, "message", "MessaggioRiavviaProgramma", str_lingua)
 
             ok = True
         End If
 
-        ret = ok
-
-        Return (ret)
+        Return ok
     End Function
 
     ''' <summary>

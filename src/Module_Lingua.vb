@@ -113,8 +113,6 @@ Module Module_Lingua
         Dim k_riga As Integer
         Dim str_sql As String
         Dim str_cnn_db As String
-        Dim FLG_OK As Boolean = False
-        Dim FLG_ANCORA_UNA_RIGA As Boolean = False
         Dim Lista_Campi_Lingua_Supportati As Collection = New Collection
 
         ' Ricostruisco i campi di Data language
@@ -212,10 +210,8 @@ Module Module_Lingua
     Public Function Visualizza_DB_Lingua() As Boolean
 
         Dim cnn As System.Data.OleDb.OleDbConnection
-        Dim cmd As System.Data.OleDb.OleDbCommand
         Dim str_sql As String
         Dim str_cnn_db As String
-        Dim rs As System.Data.OleDb.OleDbDataReader = Nothing
         Dim FLG_OK As Boolean = False
 
         Visualizza_DB_Lingua = FLG_OK
@@ -237,11 +233,9 @@ Module Module_Lingua
         ' 20081228
         da.Fill(ds, DB_TABELLA_LINGUA)
 
-        cmd = New System.Data.OleDb.OleDbCommand()
         ' -- Chiudo connessione
         cnn.Close()
         ' 20081228
-        cmd.Dispose()
         cnn.Dispose()
 
         Visualizza_DB_Lingua = FLG_OK
@@ -262,7 +256,6 @@ Module Module_Lingua
         Dim cmd As System.Data.OleDb.OleDbCommand
         Dim str_sql As String
         Dim str_cnn_db As String
-        Dim k_riga As Integer
         Dim FLG_OK As Boolean = False
         Dim FLG_Parameter_Exist As Boolean
 
@@ -312,7 +305,7 @@ Module Module_Lingua
 
         FLG_OK = True
         Try
-            k_riga = cmd.ExecuteNonQuery
+            cmd.ExecuteNonQuery()
             ' Counts only rows actually inserted. This module only ever increments it.
             l_LINGUE_MESSAGGI_AGGIUNTI = l_LINGUE_MESSAGGI_AGGIUNTI + 1
         Catch ex As Exception
@@ -431,11 +424,8 @@ Module Module_Lingua
 
         Dim str_messaggio As String
         Dim FLG_LETTA_VOCE As Boolean = True
-        Dim str_parametro_lingua As String
 
         Form_Leggi_Messaggi = FLG_LETTA_VOCE
-
-        str_parametro_lingua = str_lingua
 
         arrCntl = getControls(f, True)
         ' cycle through array to test each element in array for its type, 
@@ -447,7 +437,7 @@ Module Module_Lingua
                     Or TypeOf (elem) Is Form Then
                 ' DEBUG-named controls keep their designer text.
                 If Not (InStr(UCase(elem.Name), "DEBUG") > 0) Then
-                    str_messaggio = Leggi_DB_Lingua(cnn, f.Name, elem.Parent.Name, elem.Name, str_parametro_lingua)
+                    str_messaggio = Leggi_DB_Lingua(cnn, f.Name, elem.Parent.Name, elem.Name, str_lingua)
                     If str_messaggio <> "" Then
                         elem.Text = str_messaggio
                     Else
@@ -469,20 +459,16 @@ Module Module_Lingua
     Public Sub Menu_Leggi_Messaggi(ByVal cnn As System.Data.OleDb.OleDbConnection, _
                                         ByVal f As Form, ByVal m As MenuStrip, str_lingua As String)
         Dim str_messaggio As String
-        Dim str_parametro_lingua As String
-        '
-        str_parametro_lingua = str_lingua
 
         Dim listmenues As List(Of ToolStripItem) = New List(Of ToolStripItem)
         For Each item In m.Items
             GetMenues(item, listmenues)
         Next
 
-        Dim sdebug As String = ""
         For Each dropDownItem As ToolStripItem In listmenues
 
             Debug.Print(dropDownItem.Name & " - " & dropDownItem.Text & " - menu")
-            str_messaggio = Leggi_DB_Lingua(cnn, f.Name, "menu", dropDownItem.Name, str_parametro_lingua)
+            str_messaggio = Leggi_DB_Lingua(cnn, f.Name, "menu", dropDownItem.Name, str_lingua)
             ' An empty result keeps the item's current text, as in Form_Leggi_Messaggi.
             If str_messaggio <> "" Then
                 dropDownItem.Text = str_messaggio
@@ -524,7 +510,6 @@ Module Module_Lingua
         Dim cmd As System.Data.OleDb.OleDbCommand
         Dim rs As System.Data.OleDb.OleDbDataReader = Nothing
         Dim str_sql As String
-        Dim FLG_OK As Boolean = False
         Dim str_messaggio_lingua_str As String
         Dim str_valore_trovato As String
 
@@ -654,43 +639,41 @@ Module Module_Lingua
 
         ' Read Database
         Dim str_messaggio As String
-        Dim str_parametro_lingua As String
         Dim FLG_LETTA_VOCE_DB As Boolean = False
 
         Messaggi_Form_Std_Read = FLG_LETTA_VOCE_DB
         ' 
-        str_parametro_lingua = str_lingua
         ' -------------------------------------------
         ' LETTURE DATABASE
         ' ------------------------------------------
-        str_messaggio = Leggi_DB_Lingua(cnn, f.Name, "message", "MessaggioParametroStampanteMemorizzato", str_parametro_lingua)
+        str_messaggio = Leggi_DB_Lingua(cnn, f.Name, "message", "MessaggioParametroStampanteMemorizzato", str_lingua)
         If str_messaggio <> "" Then
             MessaggioParametroStampanteMemorizzato = str_messaggio
-            MessaggioParametroLayoutMemorizzato = Leggi_DB_Lingua(cnn, f.Name, "message", "MessaggioParametroLayoutMemorizzato", str_parametro_lingua)
-            MessaggioBilancia_Impossibile_Collegarsi = Leggi_DB_Lingua(cnn, f.Name, "message", "MessaggioBilancia_Impossibile_Collegarsi", str_parametro_lingua)
+            MessaggioParametroLayoutMemorizzato = Leggi_DB_Lingua(cnn, f.Name, "message", "MessaggioParametroLayoutMemorizzato", str_lingua)
+            MessaggioBilancia_Impossibile_Collegarsi = Leggi_DB_Lingua(cnn, f.Name, "message", "MessaggioBilancia_Impossibile_Collegarsi", str_lingua)
 
-            FormCaption_Salvataggio = Leggi_DB_Lingua(cnn, f.Name, "message", "FormCaption_Salvataggio", str_parametro_lingua)
-            FormCaption_Attenzione = Leggi_DB_Lingua(cnn, f.Name, "message", "FormCaption_Attenzione", str_parametro_lingua)
-            FormCaption_Errore = Leggi_DB_Lingua(cnn, f.Name, "message", "FormCaption_Errore", str_parametro_lingua)
+            FormCaption_Salvataggio = Leggi_DB_Lingua(cnn, f.Name, "message", "FormCaption_Salvataggio", str_lingua)
+            FormCaption_Attenzione = Leggi_DB_Lingua(cnn, f.Name, "message", "FormCaption_Attenzione", str_lingua)
+            FormCaption_Errore = Leggi_DB_Lingua(cnn, f.Name, "message", "FormCaption_Errore", str_lingua)
 
-            AskMessage_Reimpostare_Info_Ultimo_Fasciatore = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Reimpostare_Info_Ultimo_Fasciatore", str_parametro_lingua)
-            AskMessage_Nuovo_Pallet_Da_Stampare = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Nuovo_Pallet_Da_Stampare", str_parametro_lingua)
-            AskMessage_Cancellare_Elemento_Fasciatore_Selezionato = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Cancellare_Elemento_Fasciatore_Selezionato", str_parametro_lingua)
-            AskMessage_Disabilitare_Richiesta_Stato_Automatica_Bilancia = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Disabilitare_Richiesta_Stato_Automatica_Bilancia", str_parametro_lingua)
-            AskMessage_Abilitare_Richiesta_Stato_Automatica_Bilancia = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Abilitare_Richiesta_Stato_Automatica_Bilancia", str_parametro_lingua)
+            AskMessage_Reimpostare_Info_Ultimo_Fasciatore = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Reimpostare_Info_Ultimo_Fasciatore", str_lingua)
+            AskMessage_Nuovo_Pallet_Da_Stampare = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Nuovo_Pallet_Da_Stampare", str_lingua)
+            AskMessage_Cancellare_Elemento_Fasciatore_Selezionato = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Cancellare_Elemento_Fasciatore_Selezionato", str_lingua)
+            AskMessage_Disabilitare_Richiesta_Stato_Automatica_Bilancia = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Disabilitare_Richiesta_Stato_Automatica_Bilancia", str_lingua)
+            AskMessage_Abilitare_Richiesta_Stato_Automatica_Bilancia = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Abilitare_Richiesta_Stato_Automatica_Bilancia", str_lingua)
 
-            AskMessage_Exit_Program = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Exit_Program", str_parametro_lingua)
-            AskMessage_Edit_Fasciatore_Disabled = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Edit_Fasciatore_Disabled", str_parametro_lingua)
-            AskMessage_Edit_Fasciatore_Enable = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Edit_Fasciatore_Enable", str_parametro_lingua)
-            AskMessage_Restart_Program = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Restart_Program", str_parametro_lingua)
-            AskMessage_Cambio_Lingua = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Cambio_Lingua", str_parametro_lingua)
+            AskMessage_Exit_Program = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Exit_Program", str_lingua)
+            AskMessage_Edit_Fasciatore_Disabled = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Edit_Fasciatore_Disabled", str_lingua)
+            AskMessage_Edit_Fasciatore_Enable = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Edit_Fasciatore_Enable", str_lingua)
+            AskMessage_Restart_Program = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Restart_Program", str_lingua)
+            AskMessage_Cambio_Lingua = Leggi_DB_Lingua(cnn, f.Name, "message", "AskMessage_Cambio_Lingua", str_lingua)
 
-            Messaggio_Label_PALLET_L_STD = Leggi_DB_Lingua(cnn, f.Name, "message", "Messaggio_Label_PALLET_L_STD", str_parametro_lingua)
-            Messaggio_Label_PALLET_W_STD = Leggi_DB_Lingua(cnn, f.Name, "message", "Messaggio_Label_PALLET_W_STD", str_parametro_lingua)
-            Messaggio_Label_PALLET_L_NO_STD = Leggi_DB_Lingua(cnn, f.Name, "message", "Messaggio_Label_PALLET_L_NO_STD", str_parametro_lingua)
-            Messaggio_Label_PALLET_W_NO_STD = Leggi_DB_Lingua(cnn, f.Name, "message", "Messaggio_Label_PALLET_W_NO_STD", str_parametro_lingua)
-            Messaggio_Label_Attendere = Leggi_DB_Lingua(cnn, f.Name, "message", "Messaggio_Label_Attendere", str_parametro_lingua)
-            Messaggio_Label_TIPO_BILANCIA_MSG = Leggi_DB_Lingua(cnn, f.Name, "message", "Messaggio_Label_TIPO_BILANCIA_MSG", str_parametro_lingua)
+            Messaggio_Label_PALLET_L_STD = Leggi_DB_Lingua(cnn, f.Name, "message", "Messaggio_Label_PALLET_L_STD", str_lingua)
+            Messaggio_Label_PALLET_W_STD = Leggi_DB_Lingua(cnn, f.Name, "message", "Messaggio_Label_PALLET_W_STD", str_lingua)
+            Messaggio_Label_PALLET_L_NO_STD = Leggi_DB_Lingua(cnn, f.Name, "message", "Messaggio_Label_PALLET_L_NO_STD", str_lingua)
+            Messaggio_Label_PALLET_W_NO_STD = Leggi_DB_Lingua(cnn, f.Name, "message", "Messaggio_Label_PALLET_W_NO_STD", str_lingua)
+            Messaggio_Label_Attendere = Leggi_DB_Lingua(cnn, f.Name, "message", "Messaggio_Label_Attendere", str_lingua)
+            Messaggio_Label_TIPO_BILANCIA_MSG = Leggi_DB_Lingua(cnn, f.Name, "message", "Messaggio_Label_TIPO_BILANCIA_MSG", str_lingua)
 
             FLG_LETTA_VOCE_DB = True
         End If
@@ -797,7 +780,6 @@ Module Module_Lingua
             GetMenues(item, listmenues)
         Next
 
-        Dim sdebug As String = ""
         For Each dropDownItem As ToolStripItem In listmenues
 
             Debug.Print(dropDownItem.Name & " - " & dropDownItem.Text & " - menu")

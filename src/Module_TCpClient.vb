@@ -17,12 +17,10 @@ Module Module_TCpClient
     ''' tcpip_timeout or fills tcpip_str_dato_ricevuto. On timeout it returns "".
     ''' </summary>
     Public Function Tcpip_Attesa_Dato() As String
-        Dim str_dato_tcpip As String = ""
         Do
             Application.DoEvents()
         Loop Until tcpip_timeout Or tcpip_str_dato_ricevuto <> ""
-        str_dato_tcpip = tcpip_str_dato_ricevuto
-        Tcpip_Attesa_Dato = str_dato_tcpip
+        Tcpip_Attesa_Dato = tcpip_str_dato_ricevuto
     End Function
 
     Public Function Tcpip_Send_Cmd_attendi_risposta(ip_server As String, port As Integer, message_cmd As String) As Boolean

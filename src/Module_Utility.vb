@@ -85,9 +85,7 @@ Module Module_Utility
     ''' </summary>
     Public Sub Stampanti_Lista_Printer(ByVal v As Collection)
         Dim p As String
-        Dim count_printer As Long = 0
         For Each p In System.Drawing.Printing.PrinterSettings.InstalledPrinters
-            count_printer += 1
             v.Add(p)
         Next p
     End Sub
@@ -97,7 +95,6 @@ Module Module_Utility
     ''' </summary>
     Public Function Chk_Printer(nome_stampante As String) As Boolean
         Dim prnt_corr As String
-        Dim count_printer As Long = 0
         Dim printer_presente As Boolean = False
         Chk_Printer = printer_presente
         '''agg 20140120
@@ -106,7 +103,6 @@ Module Module_Utility
             Exit Function
         End If
         For Each prnt_corr In System.Drawing.Printing.PrinterSettings.InstalledPrinters
-            count_printer += 1
             If nome_stampante = prnt_corr Then
                 printer_presente = True
             End If

@@ -9,13 +9,10 @@ Module Module_XML_FILE
         Dim nodes As XmlNodeList
         Dim node As XmlNode
         Dim aas As String
-        Dim ris As Boolean
         Dim a_risposta As Boolean = False
 
         Leggi_XML = a_risposta
         Try
-            ris = True
-
             xmlDoc = New Xml.XmlDocument()
             xmlDoc.XmlResolver = Nothing
             xmlDoc.Load(file_xml)
@@ -95,10 +92,7 @@ Module Module_XML_FILE
 
     Public Sub Scrivi_XML(ByVal file_xml As String)
 
-        Dim v As Boolean
-
-        v = System.IO.File.Exists(file_xml)
-        If v Then System.IO.File.Delete(file_xml)
+        If System.IO.File.Exists(file_xml) Then System.IO.File.Delete(file_xml)
 
         Try
             Dim writer As New XmlTextWriter(file_xml, System.Text.Encoding.UTF8)
@@ -189,9 +183,6 @@ Module Module_XML_FILE
 
         Dim ds As System.Data.DataSet = New System.Data.DataSet
         Dim r As String = Nothing
-        Dim ris As String = Nothing
-
-        Leggi_Ini_XML = ris
 
         Try
             ds.ReadXml(nomefile)
@@ -202,20 +193,13 @@ Module Module_XML_FILE
         End Try
         ds = Nothing
 
-        ris = r
-
-        Leggi_Ini_XML = ris
+        Leggi_Ini_XML = r
 
     End Function
 
     Public Function Scrivi_Ini_XML(ByVal nomefile As String, ByVal paragrafo As String, ByVal opzione As String, ByVal valore As String) As String
 
         Dim ds As System.Data.DataSet = New System.Data.DataSet
-        Dim r As String = Nothing
-        Dim ris As String = Nothing
-
-        Scrivi_Ini_XML = ris
-
         If System.IO.File.Exists(nomefile) Then
             ds.ReadXml(nomefile)
             If ds.Tables.Contains(paragrafo) Then
@@ -231,28 +215,21 @@ Module Module_XML_FILE
                 ds.Tables(paragrafo).Columns.Add(opzione)
                 ds.Tables(paragrafo).Rows.Add(valore)
             End If
-            r = valore
         Else
             ds.DataSetName = "Settings"
             ds.Tables.Add(paragrafo)
             ds.Tables(paragrafo).Columns.Add(opzione)
             ds.Tables(paragrafo).Rows.Add(valore)
-            r = valore
         End If
         ds.WriteXml(nomefile)
         ds = Nothing
 
-        ris = valore
-
-        Scrivi_Ini_XML = ris
+        Scrivi_Ini_XML = valore
 
     End Function
 
     Public Function Leggi_Ini_XML_Def(ByVal nomefile As String, ByVal paragrafo As String, ByVal opzione As String, ByVal valore_def As String) As String
         Dim b As String = Nothing
-        Dim ris As String = Nothing
-
-        Leggi_Ini_XML_Def = ris
 
         b = Leggi_Ini_XML(nomefile, paragrafo, opzione)
         If IsNothing(b) Then
@@ -260,9 +237,7 @@ Module Module_XML_FILE
             b = valore_def
         End If
 
-        ris = b
-
-        Leggi_Ini_XML_Def = ris
+        Leggi_Ini_XML_Def = b
 
     End Function
 
